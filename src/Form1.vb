@@ -1,0 +1,219 @@
+''' <summary>
+''' The main window: the calibration inputs, the map grids and their charts, and the buttons that
+''' read and write the device, open old .zee files, start the monitor and test the PV positions.
+''' </summary>
+Public Class Form1
+
+    Public Ign1Angle As New ClassDrawMap
+    Public Ign1Rpm As New ClassDrawMap
+    Public Ign2Angle As New ClassDrawMap
+    Public Ign2Rpm As New ClassDrawMap
+    Public Pv1Angle As New ClassDrawMap
+    Public Pv1Rpm As New ClassDrawMap
+    Public Pv2Angle As New ClassDrawMap
+    Public Pv2Rpm As New ClassDrawMap
+    Public Pv3Angle As New ClassDrawMap
+    Public Pv3Rpm As New ClassDrawMap
+    Public Pv4Angle As New ClassDrawMap
+    Public Pv4Rpm As New ClassDrawMap
+    Public Pv5Angle As New ClassDrawMap
+    Public Pv5Rpm As New ClassDrawMap
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        DrawIgnMap(GroupBoxIgnMap1, Ign1Rpm, Ign1Angle)
+        DrawIgnMap(GroupBoxIgnMap2, Ign2Rpm, Ign2Angle)
+        DrawPvMap(GroupBoxPvMap1, Pv1Rpm, Pv1Angle)
+        DrawPvMap(GroupBoxPvMap2, Pv2Rpm, Pv2Angle)
+        DrawPvMap(GroupBoxPvMap3, Pv3Rpm, Pv3Angle)
+        DrawPvMap(GroupBoxPvMap4, Pv4Rpm, Pv4Angle)
+        DrawPvMap(GroupBoxPvMap5, Pv5Rpm, Pv5Angle)
+
+        ChartIgnInit()
+        ChartPvInit()
+        DrawIgnChart()
+        DrawPvChart()
+    End Sub
+
+    ''' <summary>
+    ''' Ten numbered points: rpm on the first row, angle on the second.
+    ''' </summary>
+    Private Sub DrawIgnMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap)
+        rpm.DrawPointLabel(forma, 62, 16, 10)
+        rpm.DrawIgnRpm(forma, 62, 32, 10)
+        angle.DrawIgnAngle(forma, 62, 54, 10)
+    End Sub
+
+    ''' <summary>
+    ''' Eight numbered points: rpm on the first row, valve opening on the second.
+    ''' </summary>
+    Private Sub DrawPvMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal pv As ClassDrawMap)
+        rpm.DrawPointLabel(forma, 62, 16, 8)
+        rpm.DrawIgnRpm(forma, 62, 32, 8)
+        pv.DrawPvAngle(forma, 62, 54, 8)
+    End Sub
+
+    Private Sub IgnPoints_ValueChanged(sender As Object, e As EventArgs) Handles NrIgnPointsMap1.ValueChanged, NrIgnPointsMap2.ValueChanged
+        DrawIgnChart()
+    End Sub
+
+    Private Sub PvPoints_ValueChanged(sender As Object, e As EventArgs) Handles PvMap1Points.ValueChanged, PvMap2Points.ValueChanged, PvMap3Points.ValueChanged, PvMap4Points.ValueChanged, PvMap5Points.ValueChanged
+        DrawPvChart()
+    End Sub
+
+    ''' <summary>
+    ''' Connect: while no device is open, each tick tries to open one and identifies it; while one
+    ''' is open, each tick checks that it still answers. A failed call closes the link.
+    ''' </summary>
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        If ftHandle = IntPtr.Zero Then
+            If FT_Open(0, ftHandle) <> FT_OK Then
+                ftHandle = IntPtr.Zero
+                Exit Sub
+            End If
+            FT_SetBaudRate(ftHandle, 38400)
+            FT_SetTimeouts(ftHandle, 500, 500)
+            FT_Purge(ftHandle, 1)
+            IdentifyDevice()
+        Else
+            AVR_SetAddress(DEVICE_VER_ADDR)
+        End If
+        If comErr = 1 Then
+            FT_Close(ftHandle)
+            ftHandle = IntPtr.Zero
+            LabelDevice.Text = "No device connected"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads the device code and the software version, which follow one another from
+    ''' DEVICE_VER_ADDR, and shows them. Stops at the first failed call.
+    ''' </summary>
+    Private Sub IdentifyDevice()
+        Dim id(SOFTWARE_VER_ADDR + 2) As Integer
+
+        AVR_SetAddress(DEVICE_VER_ADDR)
+        For addr As Integer = DEVICE_VER_ADDR To SOFTWARE_VER_ADDR + 2
+            If comErr = 1 Then Exit Sub
+            id(addr) = AVR_ReadEeprom()
+        Next
+        If comErr = 1 Then Exit Sub
+
+        If id(DEVICE_VER_ADDR) + id(DEVICE_VER_ADDR + 1) * 256 = DEVICE_CODE_PCDI_10T Then
+            AvrDeviceVerTxt = DEVICE_NAME_PCDI_10T
+        Else
+            AvrDeviceVerTxt = DEVICE_NAME_PCDI_10VT
+        End If
+        AvrSoftwareVer = Format(id(SOFTWARE_VER_ADDR), "00") & Format(id(SOFTWARE_VER_ADDR + 1), "00") & Format(id(SOFTWARE_VER_ADDR + 2), "00")
+        TextBoxSoftwareVer.Text = AvrSoftwareVer
+        LabelDevice.Text = AvrDeviceVerTxt
+    End Sub
+
+    ''' <summary>
+    ''' Reads the device's EEPROM from address 0, as far as its model's calibration goes, and
+    ''' shows it.
+    ''' </summary>
+    Private Sub ButtonRead_Click(sender As Object, e As EventArgs) Handles ButtonRead.Click
+        Dim dataString As String = ""
+        Dim lastAddr As UInt16 = LAST_AVR_10VT_ADDR
+
+        If AvrDeviceVerTxt = DEVICE_NAME_PCDI_10T Then lastAddr = LAST_AVR_10T_ADDR
+        Timer1.Enabled = False
+        AVR_SetAddress(0)
+        For addr As Integer = 0 To lastAddr - 1
+            If comErr = 1 Then Exit For
+            dataString &= ConvertDecToStr(AVR_ReadEeprom())
+        Next
+        If comErr = 1 Then
+            MsgBox("The device does not answer.", MsgBoxStyle.OkOnly, "Error!")
+        ElseIf AvrDeviceVerTxt = DEVICE_NAME_PCDI_10T Then
+            ShowCalibration_PCDI_10T(dataString)
+        Else
+            ShowCalibration_PCDI_10VT(dataString)
+        End If
+        TakeInputText(Me)
+        Timer1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Checks that the rpm points of each map rise, then writes the calibration from
+    ''' CALIBRATION_ADDR on and has the device apply it. The bytes below are left alone.
+    ''' </summary>
+    Private Sub ButtonWrite_Click(sender As Object, e As EventArgs) Handles ButtonWrite.Click
+        Dim dataString As String
+        Dim refused As New List(Of String)
+
+        If ControlRpmPointsMap1() = 1 Then refused.Add("Ignition map 1")
+        If ControlRpmPointsMap2() = 1 Then refused.Add("Ignition map 2")
+        If AvrDeviceVerTxt = DEVICE_NAME_PCDI_10T Then
+            dataString = CollectCalibration_PCDI_10T()
+        Else
+            If ControlRpmPointsPv1() = 1 Then refused.Add("PV map 1")
+            If ControlRpmPointsPv2() = 1 Then refused.Add("PV map 2")
+            If ControlRpmPointsPv3() = 1 Then refused.Add("PV map 3")
+            If ControlRpmPointsPv4() = 1 Then refused.Add("PV map 4")
+            If ControlRpmPointsPv5() = 1 Then refused.Add("PV map 5")
+            dataString = CollectCalibration_PCDI_10VT()
+        End If
+        If refused.Count > 0 Then
+            MsgBox("The rpm points must rise from point to point in: " & String.Join(", ", refused) & ".", MsgBoxStyle.OkOnly, "Error!")
+            Exit Sub
+        End If
+
+        Timer1.Enabled = False
+        AVR_SetAddress(CALIBRATION_ADDR)
+        For addr As Integer = CALIBRATION_ADDR To dataString.Length \ 2 - 1
+            If comErr = 1 Then Exit For
+            AVR_WriteEeprom(ConvertStrToDec(dataString.Substring(addr * 2, 2)))
+        Next
+        If comErr = 0 Then AVR_ApplyNewSettings()
+        If comErr = 1 Then MsgBox("The device does not answer.", MsgBoxStyle.OkOnly, "Error!")
+        Timer1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from an old .zee file, in the layout of the connected model.
+    ''' </summary>
+    Private Sub ButtonOpen_Click(sender As Object, e As EventArgs) Handles ButtonOpen.Click
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Try
+            Dim dataString As String = IO.File.ReadAllText(OpenFileDialog1.FileName)
+            If AvrDeviceVerTxt = DEVICE_NAME_PCDI_10T Then
+                ConvertOldZee_pcdi10T(dataString)
+            Else
+                ConvertOldZee_pcdi10VT(dataString)
+            End If
+            TakeInputText(Me)
+        Catch
+            MsgBox("The file holds a value that the form cannot take.", MsgBoxStyle.OkOnly, "Error!")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes each input's value the number that its text shows, kept within its range, as Windows
+    ''' does when the value is next read. Show and ConvertOldZee set the text; under Mono a
+    ''' NumericUpDown can miss such a change and keep its old value.
+    ''' </summary>
+    Private Sub TakeInputText(ByVal parent As Control)
+        Dim value As Decimal
+        For Each c As Control In parent.Controls
+            Dim input As NumericUpDown = TryCast(c, NumericUpDown)
+            If input IsNot Nothing AndAlso Decimal.TryParse(input.Text, value) Then
+                input.Value = Math.Min(Math.Max(value, input.Minimum), input.Maximum)
+            End If
+            TakeInputText(c)
+        Next
+    End Sub
+
+    Private Sub ButtonMonitor_Click(sender As Object, e As EventArgs) Handles ButtonMonitor.Click
+        FormMonitor.Show()
+    End Sub
+
+    Private Sub ButtonTestPvOpen_Click(sender As Object, e As EventArgs) Handles ButtonTestPvOpen.Click
+        FormPvOpen.Show()
+    End Sub
+
+    Private Sub ButtonTestPvClose_Click(sender As Object, e As EventArgs) Handles ButtonTestPvClose.Click
+        FormPvClose.Show()
+    End Sub
+
+End Class
