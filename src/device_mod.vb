@@ -842,6 +842,8 @@ Module device_mod
         len = GetDataLength(dataString, idata)
         Form1.Advance.Text = dataString.Substring(idata, len)
 
+        idata = GetDataPosition(dataString, "23:", 0)
+        len = GetDataLength(dataString, idata)
         Form1.TriggerMode_2.Checked = dataString.Substring(idata, len)
 
         If dataError = 1 Then
