@@ -405,7 +405,7 @@ Module device_mod
             Next
         End With
 
-        str = str & ConvertDecToStr(1 - Form1.TriggerMode_2.Checked)
+        str = str & ConvertDecToStr(1 - (Form1.TriggerMode_2.Checked And 1))
         str = str & ConvertDecToStr(Form1.PvMapSw.Checked And 1)
 
         ' The string now covers bytes 0 to &HDF, which is 224 bytes or 448 hex characters.
@@ -484,7 +484,7 @@ Module device_mod
 
         ' For this model the trigger mode directly follows Advance, at TRIGGER_MODE_10T_ADDR
         ' (&H71). That makes the string &H72 bytes long, which is LAST_AVR_10T_ADDR.
-        str = str & ConvertDecToStr(1 - Form1.TriggerMode_2.Checked)
+        str = str & ConvertDecToStr(1 - (Form1.TriggerMode_2.Checked And 1))
 
         Return str
     End Function
