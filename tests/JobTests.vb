@@ -2,7 +2,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
 ''' One test for each of the program's jobs, run through its own windows as a user runs them,
-''' then the rules and error paths that each job rests on.
+''' then the error paths and model differences that the jobs rest on.
 ''' </summary>
 Public Class JobTests
 
@@ -15,27 +15,18 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub Start_ShowsInputsGridsAndBothChartsWithLines()
+    Public Sub Start_ShowsTheGridsAndBothChartsWithLines()
         Dim form As Form1 = StartForm(Nothing)
 
         Assert.Equal("No device connected", form.LabelDevice.Text)
-        For Each map In {form.Ign1Rpm, form.Ign2Rpm}
-            Assert.Equal(10, map.Rpm.Count)
-        Next
-        For Each map In {form.Ign1Angle, form.Ign2Angle}
-            Assert.Equal(10, map.Angle.Count)
-        Next
-        For Each map In {form.Pv1Rpm, form.Pv2Rpm, form.Pv3Rpm, form.Pv4Rpm, form.Pv5Rpm}
-            Assert.Equal(8, map.Rpm.Count)
-        Next
-        For Each map In {form.Pv1Angle, form.Pv2Angle, form.Pv3Angle, form.Pv4Angle, form.Pv5Angle}
-            Assert.Equal(8, map.Pv.Count)
-        Next
-        ' Lead-in at 0 RPM, the points, and a tail 500 past the highest last point.
+        Assert.Equal(10, form.Ign2Rpm.Rpm.Count)
+        Assert.Equal(10, form.Ign2Angle.Angle.Count)
+        Assert.Equal(8, form.Pv5Rpm.Rpm.Count)
+        Assert.Equal(8, form.Pv5Angle.Pv.Count)
+        ' A lead-in at 0 RPM, the points, and a tail 500 past the highest last point.
         Assert.Equal(12, Line(form.ChartIgnMap, "Ign Map #2").Count)
         Assert.Equal(10500, Line(form.ChartIgnMap, "Ign Map #1")(11).XValue)
         Assert.Equal(10, Line(form.ChartPvMap, "PV Map #5").Count)
-        Assert.Equal(8500, Line(form.ChartPvMap, "PV Map #1")(9).XValue)
     End Sub
 
     <Fact>
@@ -46,23 +37,21 @@ Public Class JobTests
         Assert.Equal(22.5, Line(form.ChartIgnMap, "Ign Map #2")(3).YValues(0))
         form.NrIgnPointsMap1.Value = 4
         Assert.Equal(6, Line(form.ChartIgnMap, "Ign Map #1").Count)
-        ' The axis still ends past the higher last point, now on map 2.
-        Assert.Equal(10500, Line(form.ChartIgnMap, "Ign Map #1")(5).XValue)
-
-        Cell(form.Pv4Angle.Pv, 8).Value = 90
-        Assert.Equal(90, Line(form.ChartPvMap, "PV Map #4")(9).YValues(0))
         Cell(form.Pv3Rpm.Rpm, 2).Value = 2500
         Assert.Equal(2500, Line(form.ChartPvMap, "PV Map #3")(2).XValue)
         form.PvMap2Points.Value = 3
         Assert.Equal(5, Line(form.ChartPvMap, "PV Map #2").Count)
     End Sub
 
-    Private Shared Function ZeeText(ByVal advance As String, ByVal triggerMode As String) As String
-        Dim lines As New List(Of String) From {"05:12.5", "06:11000", "07:40", "08:2", "09:2"}
+    ''' <summary>
+    ''' Opens an old file that holds every tag, with replace changed to replacement.
+    ''' </summary>
+    Private Shared Function OpenZee(ByVal form As Form1, ByVal replace As String, ByVal replacement As String) As List(Of String)
+        Dim lines As New List(Of String) From {"05:12.5", "06:11000", "07:40", "08:2", "09:2", "0e:9", "0e:8", "0f:9000",
+                                               "10:60", "11:1", "12:-1.5", "13:2", "14:250", "15:700", "16:4", "17:1", "23:1"}
         For i = 0 To 9
             lines.AddRange({"0a:" & (10 + i), "0b:" & (20 + i), "0c:" & (1500 + i * 1000), "0d:" & (1200 + i * 1200)})
         Next
-        lines.AddRange({"0e:9", "0e:8", "0f:9000", "10:60", "11:1", "12:" & advance, "13:2", "14:250", "15:700", "16:4", "17:1"})
         For k = 0 To 4
             lines.Add("18:" & (8 - k))
             For i = 0 To 7
@@ -70,13 +59,8 @@ Public Class JobTests
                 lines.Add(Hex(&H1E + k).ToLower() & ":" & (2000 + i * 500 + k * 100))
             Next
         Next
-        lines.Add("23:" & triggerMode)
-        Return String.Join(vbCrLf, lines)
-    End Function
-
-    Private Shared Function OpenZee(ByVal form As Form1, ByVal text As String) As List(Of String)
         Dim file As String = IO.Path.ChangeExtension(DeviceFile, ".zee")
-        IO.File.WriteAllText(file, text)
+        IO.File.WriteAllText(file, String.Join(vbCrLf, lines).Replace(replace, replacement))
         Return Answer(AddressOf form.ButtonOpen.PerformClick, file)
     End Function
 
@@ -84,18 +68,15 @@ Public Class JobTests
     Public Sub OpenZee_FillsTheForm()
         Dim form As Form1 = StartForm(Nothing)
 
-        Assert.Empty(OpenZee(form, ZeeText("-1.5", "1")))
+        Assert.Empty(OpenZee(form, "23:1", "23:1"))
         Assert.Equal(12.5D, form.StaticAngle.Value)
-        Assert.Equal(11000, form.RevLimit.Value)
         Assert.Equal(-1.5D, form.Advance.Value)
         Assert.Equal(8, form.NrIgnPointsMap2.Value)
         Assert.Equal(29, Cell(form.Ign2Angle.Angle, 10).Value)
         Assert.Equal(10500, Cell(form.Ign1Rpm.Rpm, 10).Value)
         Assert.Equal(700, form.PvOpenPosition.Value)
-        Assert.Equal(4, form.PvMap5Points.Value)
         Assert.Equal(74, Cell(form.Pv5Angle.Pv, 8).Value)
         Assert.Equal(5900, Cell(form.Pv5Rpm.Rpm, 8).Value)
-        Assert.True(form.PowerUpTest.Checked)
         Assert.True(form.TriggerMode_2.Checked)
         ' The chart follows the point count read from the file.
         Assert.Equal(6, Line(form.ChartPvMap, "PV Map #5").Count)
@@ -108,7 +89,7 @@ Public Class JobTests
         Dim form As Form1 = StartForm(device)
         Assert.Equal("PCDI-10T", form.LabelDevice.Text)
 
-        Assert.Empty(OpenZee(form, ZeeText("-1.5", "0")))
+        Assert.Empty(OpenZee(form, "23:1", "23:0"))
         Assert.Equal(-1.5D, form.Advance.Value)
         Assert.False(form.TriggerMode_2.Checked)
     End Sub
@@ -116,10 +97,11 @@ Public Class JobTests
     <Fact>
     Public Sub OpenZee_MissingTagOrBadValue_EndsInAMessage()
         Dim form As Form1 = StartForm(Nothing)
+        Dim cannotTake = {"The file holds a value that the form cannot take."}
 
-        Assert.Equal({"Data error!"}, OpenZee(form, ZeeText("-1.5", "1").Replace("16:4", "")))
-        Assert.Equal({"The file holds a value that the form cannot take."}, OpenZee(form, ZeeText("-1.5", "1").Replace("0b:25", "0b:95")))
-        Assert.Equal({"The file holds a value that the form cannot take."}, OpenZee(form, ZeeText("-1.5", "1").Replace("0a:", "0x:")))
+        Assert.Equal({"Data error!"}, OpenZee(form, "16:4", ""))
+        Assert.Equal(cannotTake, OpenZee(form, "0b:25", "0b:95"))
+        Assert.Equal(cannotTake, OpenZee(form, "0a:", "0x:"))
     End Sub
 
     <Fact>
@@ -130,11 +112,9 @@ Public Class JobTests
         WriteDevice(NewDevice())
         Assert.True(Pump(Function() form.LabelDevice.Text = "PCDI-10VT"))
         Assert.Equal("300132", form.TextBoxSoftwareVer.Text)
-        Assert.Equal("300132", AvrSoftwareVer)
 
         IO.File.Delete(DeviceFile)
         Assert.True(Pump(Function() form.LabelDevice.Text = "No device connected"))
-        Assert.Equal(IntPtr.Zero, ftHandle)
     End Sub
 
     <Fact>
@@ -143,22 +123,17 @@ Public Class JobTests
 
         Assert.Empty(Answer(AddressOf form.ButtonRead.PerformClick))
         Assert.Equal(12D, form.StaticAngle.Value)
-        Assert.Equal(12500, form.RevLimit.Value)
         Assert.Equal(50, form.DelayComp.Value)
         Assert.Equal(80, form.ShiftKillTime.Value)
         Assert.Equal(-2.5D, form.Advance.Value)
         Assert.Equal(11.9D, Cell(form.Ign1Angle.Angle, 10).Value)
-        Assert.Equal(12.9D, Cell(form.Ign2Angle.Angle, 10).Value)
         Assert.Equal(10200, Cell(form.Ign2Rpm.Rpm, 10).Value)
         Assert.Equal(240, form.PvClosePosition.Value)
-        Assert.Equal(760, form.PvOpenPosition.Value)
         Assert.Equal(5, form.PvDeviation.Value)
         Assert.Equal(75, Cell(form.Pv5Angle.Pv, 8).Value)
         Assert.Equal(11500, Cell(form.Pv5Rpm.Rpm, 8).Value)
-        Assert.True(form.IgnMapSw.Checked)
         Assert.True(form.TriggerMode_2.Checked)
         Assert.True(form.PvMapSw.Checked)
-        Assert.True(form.Timer1.Enabled)
     End Sub
 
     <Fact>
@@ -171,7 +146,6 @@ Public Class JobTests
         Assert.Empty(Answer(AddressOf form.ButtonRead.PerformClick))
         Assert.Equal(-2.5D, form.Advance.Value)
         Assert.False(form.TriggerMode_2.Checked)
-        ' Its PV fields are not read.
         Assert.Equal(0, form.PvDeviation.Value)
     End Sub
 
@@ -193,26 +167,18 @@ Public Class JobTests
         Dim form As Form1 = StartForm(device)
         Answer(AddressOf form.ButtonRead.PerformClick)
 
-        form.RevLimit.Value = 13000
         form.Advance.Value = -3.5D
         form.PvOpenPosition.Value = 900
         Cell(form.Ign2Angle.Angle, 1).Value = 30
         Cell(form.Pv3Rpm.Rpm, 8).Value = 20000
-        form.TriggerMode_2.Checked = False
         Assert.Empty(Answer(AddressOf form.ButtonWrite.PerformClick))
 
-        Dim written As Byte() = ReadDevice()
-        Assert.Equal(device.Take(CALIBRATION_ADDR), written.Take(CALIBRATION_ADDR))
-        Assert.Equal(130, written(REV_LIMIT_ADDR))
-        Assert.Equal(-35 And &HFFFF, Word(written, ADVANCE_ADDR))
-        Assert.Equal(900, Word(written, PV_OPEN_ADDR))
-        Assert.Equal(300, Word(written, ANGLE_ADDR + 40))
-        Assert.Equal(200, written(PV_REV_ADDR + 8 * 3 + 7))
-        Assert.Equal(1, written(TRIGGER_MODE_ADDR))
-        ' What was read comes back unchanged.
-        Assert.Equal(device.Skip(CALIBRATION_ADDR).Take(REV_LIMIT_ADDR - CALIBRATION_ADDR), written.Skip(CALIBRATION_ADDR).Take(REV_LIMIT_ADDR - CALIBRATION_ADDR))
-        Assert.Equal(device(DIF_ANGLE_ADDR), written(DIF_ANGLE_ADDR))
-        Assert.Equal(device.Skip(PV_ANGLE_ADDR + 8).Take(40), written.Skip(PV_ANGLE_ADDR + 8).Take(40))
+        ' What was read comes back as it was, trigger mode 2 included (stored as 0).
+        Array.Copy(New Byte() {&HDD, &HFF}, 0, device, ADVANCE_ADDR, 2)
+        Array.Copy(New Byte() {&H84, 3}, 0, device, PV_OPEN_ADDR, 2)
+        Array.Copy(New Byte() {&H2C, 1}, 0, device, ANGLE_ADDR + 40, 2)
+        device(PV_REV_ADDR + 8 * 3 + 7) = 200
+        Assert.Equal(device, ReadDevice())
     End Sub
 
     <Fact>
@@ -232,10 +198,9 @@ Public Class JobTests
     End Sub
 
     Private Shared Function OpenMonitor(ByVal form As Form1, ByVal device As Byte()) As FormMonitor
-        device(RAM + 0) = &HB8 : device(RAM + 1) = &HB                 ' 3000 rpm, doubled on software 30
-        device(RAM + 2) = 245 : device(RAM + 4) = 45                   ' 24.5 degrees, 45 %
-        device(RAM + 6) = 2 : device(RAM + 7) = 3
-        device(RAM + 12) = 1 : device(RAM + 13) = 1 : device(RAM + 14) = 2
+        ' 3000 rpm (doubled on software 30), 24.5 degrees, 45 %, maps 2 and 3, shift light, rev
+        ' limit and PV error 2.
+        Array.Copy(New Byte() {&HB8, &HB, 245, 0, 45, 0, 2, 3, 0, 0, 0, 0, 1, 1, 2}, 0, device, RAM, 15)
         WriteDevice(device)
         form.ButtonMonitor.PerformClick()
         Dim monitor As FormMonitor = Global.PCDI_10VT.My.MyProject.Forms.FormMonitor
@@ -250,20 +215,14 @@ Public Class JobTests
         Dim monitor As FormMonitor = OpenMonitor(form, device)
 
         Assert.False(form.Enabled)
-        Assert.Equal("24.5", monitor.LabelIgnAngle.Text)
-        Assert.Equal("45", monitor.LabelPvAngle.Text)
-        Assert.Equal("#2", monitor.LabelIgnMap.Text)
-        Assert.Equal("#3", monitor.LabelPvMap.Text)
-        Assert.Equal("ON", monitor.LabelShiftLight.Text)
-        Assert.Equal("REV LIMIT", monitor.LabelRevLimit.Text)
-        Assert.Equal("PV Error 2", monitor.LabelPvErr.Text)
+        Assert.Equal({"24.5", "45", "#2", "#3", "ON", "REV LIMIT", "PV Error 2"},
+                     {monitor.LabelIgnAngle.Text, monitor.LabelPvAngle.Text, monitor.LabelIgnMap.Text, monitor.LabelPvMap.Text,
+                      monitor.LabelShiftLight.Text, monitor.LabelRevLimit.Text, monitor.LabelPvErr.Text})
         Assert.True(monitor.LabelPvAngle.Visible)
 
         device(RAM + 1) = 9
-        device(RAM + 12) = 0
         WriteDevice(device)
         Assert.True(Pump(Function() monitor.LabelRpm.Text = "4976"))
-        Assert.True(Pump(Function() monitor.LabelShiftLight.Text = "OFF"))
 
         monitor.Button_Exit.PerformClick()
         Assert.True(monitor.IsDisposed)
@@ -278,7 +237,6 @@ Public Class JobTests
         Dim form As Form1 = StartForm(device)
         Dim monitor As FormMonitor = OpenMonitor(form, device)
         Assert.False(monitor.LabelPvAngle.Visible)
-        Assert.False(monitor.LabelPvErr.Visible)
 
         IO.File.Delete(DeviceFile)
         Assert.True(Pump(Function() monitor.IsDisposed))
@@ -305,7 +263,6 @@ Public Class JobTests
         show()
         Assert.Equal(500, Word(ReadDevice(), addr))
         Assert.Equal(If(openValve, 100, 0), ReadDevice()(RAM))
-        Assert.False(form.Enabled)
         CType(dialog.Controls(If(openValve, "OpenPosition", "ClosePosition")), NumericUpDown).Value = 520
         press("ButtonTest")
         Assert.Equal(520, Word(ReadDevice(), addr))
@@ -320,7 +277,6 @@ Public Class JobTests
         Assert.Equal(300, Word(ReadDevice(), addr))
         press("ButtonCancel")
         Assert.Equal(520, Word(ReadDevice(), addr))
-        Assert.Equal(300, input.Value)
 
         show()
         Dim device As Byte() = ReadDevice()

@@ -12,32 +12,33 @@ Friend Module TestHost
     Public Const RAM As Integer = 512
 
     ''' <summary>
-    ''' A PCDI-10VT at software 30.1.32 holding a calibration that the form can show.
+    ''' A PCDI-10VT at software 30.1.32 holding a calibration that the form can show. As Collect
+    ''' writes it, slot 0 of each map block repeats map 1.
     ''' </summary>
     Public Function NewDevice() As Byte()
         Dim m(RAM + 63) As Byte
-        m(0) = DEVICE_CODE_PCDI_10VT : m(3) = 30 : m(4) = 1 : m(5) = 32
-        m(STATIC_ANGLE_ADDR) = 120 : m(REV_LIMIT_ADDR) = 125 : m(DELAY_COMP_ADDR) = 5
-        m(PULSE_PER_REV_ADDR) = 1 : m(SETTING_NR_ADDR) = 1
+        Dim bytes As New Dictionary(Of Integer, Integer) From {
+            {0, DEVICE_CODE_PCDI_10VT}, {3, 30}, {4, 1}, {5, 32}, {STATIC_ANGLE_ADDR, 120}, {REV_LIMIT_ADDR, 125},
+            {DELAY_COMP_ADDR, 5}, {PULSE_PER_REV_ADDR, 1}, {SETTING_NR_ADDR, 1}, {SHIFT_LIGHT_ADDR, 100}, {QUICK_SHIFT_ADDR, 8},
+            {IGN_MAP_SW_ADDR, 1}, {ADVANCE_ADDR, &HE7}, {ADVANCE_ADDR + 1, &HFF}, {PV_SETTING_NR_ADDR, 1}, {PV_CLOSE_ADDR, 240},
+            {PV_OPEN_ADDR, &HF8}, {PV_OPEN_ADDR + 1, 2}, {DIF_ANGLE_ADDR, 5}, {POWERUP_ADDR, 1}, {PV_MAP_SW_ADDR, 1}}
+        For Each b In bytes
+            m(b.Key) = b.Value
+        Next
         For slot = 0 To 2
             For i = 0 To 9
-                m(ANGLE_ADDR + slot * 20 + i * 2) = 100 + slot * 10 + i   ' 10.0 degrees and up
-                m(REV_ADDR + slot * 10 + i) = 10 + i * 10 + slot          ' rising rpm / 100
+                m(ANGLE_ADDR + slot * 20 + i * 2) = 100 + Math.Max(slot, 1) * 10 + i   ' 11.0 degrees and up
+                m(REV_ADDR + slot * 10 + i) = 10 + i * 10 + Math.Max(slot, 1)         ' rising rpm / 100
             Next
             m(NR_IGN_POINTS_ADDR + slot) = 10
         Next
-        m(SHIFT_LIGHT_ADDR) = 100 : m(QUICK_SHIFT_ADDR) = 8 : m(IGN_MAP_SW_ADDR) = 1
-        m(ADVANCE_ADDR) = &HE7 : m(ADVANCE_ADDR + 1) = &HFF                ' -2.5 degrees
-        m(PV_SETTING_NR_ADDR) = 1 : m(PV_CLOSE_ADDR) = 240 : m(PV_OPEN_ADDR) = &HF8 : m(PV_OPEN_ADDR + 1) = 2
-        m(DIF_ANGLE_ADDR) = 5 : m(POWERUP_ADDR) = 1
         For slot = 0 To 5
             m(PV_NR_POINTS_ADDR + slot) = 8
             For i = 0 To 7
-                m(PV_ANGLE_ADDR + slot * 8 + i) = i * 10 + slot
-                m(PV_REV_ADDR + slot * 8 + i) = 40 + i * 10 + slot
+                m(PV_ANGLE_ADDR + slot * 8 + i) = i * 10 + Math.Max(slot, 1)
+                m(PV_REV_ADDR + slot * 8 + i) = 40 + i * 10 + Math.Max(slot, 1)
             Next
         Next
-        m(TRIGGER_MODE_ADDR) = 0 : m(PV_MAP_SW_ADDR) = 1
         Return m
     End Function
 

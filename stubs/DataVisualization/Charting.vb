@@ -145,6 +145,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 GraphPane.Chart.Border.Width = ChartAreas(0).AxisX.LineWidth
             End If
             AxisChange()
+            ' An automatic top leaves a step of room above the data, as the real chart's margin does.
+            If GraphPane.YAxis.Scale.MaxAuto Then GraphPane.YAxis.Scale.Max += GraphPane.YAxis.Scale.MajorStep
             MyBase.OnPaint(e)
         End Sub
     End Class
