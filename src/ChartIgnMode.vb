@@ -2,46 +2,46 @@ Imports System.Windows.Forms.DataVisualization.Charting
 
 
 ''' <summary>
-''' Fills and draws the ignition chart. Each of the two ignition maps becomes one line of advance
-''' angle over rpm, and the lines are found by the series names set here.
+''' Fills and draws the ignition chart: one line of angle over rpm for each ignition map, found by
+''' the series names set here.
 ''' </summary>
 Module ChartIgnMode
 
     ''' <summary>
-    ''' Run once before any DrawIgnChart call. DrawIgnChart looks up the series "Ign Map #1" and
-    ''' "#2", so these names must match exactly.
+    ''' Run once before any DrawIgnChart call, which looks up the series "Ign Map #1" and "#2".
     ''' </summary>
     Public Sub ChartIgnInit()
-        ' Gridlines every 500 RPM, with a label on every second one.
-        Form1.ChartIgnMap.ChartAreas(0).AxisX.Interval = 500
-        Form1.ChartIgnMap.ChartAreas(0).AxisX.LabelStyle.Interval = 1000
-        Form1.ChartIgnMap.ChartAreas(0).AxisX.LineWidth = 2
-        Form1.ChartIgnMap.ChartAreas(0).AxisX.MajorGrid.LineDashStyle = ChartDashStyle.Dot
-        Form1.ChartIgnMap.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.Silver
-
-        ' Angles start at 0, the angle input Minimum.
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.Minimum = 0
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.Interval = 1
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.LabelStyle.Interval = 5
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.LineWidth = 2
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.MajorGrid.LineDashStyle = ChartDashStyle.Dot
-        Form1.ChartIgnMap.ChartAreas(0).AxisY.MajorGrid.LineColor = Color.Silver
+        ' Gridlines every 500 RPM and every degree, with a label on every second and fifth one.
+        With Form1.ChartIgnMap.ChartAreas(0).AxisX
+            .Interval = 500
+            .LabelStyle.Interval = 1000
+            .LineWidth = 2
+            .MajorGrid.LineDashStyle = ChartDashStyle.Dot
+            .MajorGrid.LineColor = Color.Silver
+        End With
+        With Form1.ChartIgnMap.ChartAreas(0).AxisY
+            .Minimum = 0
+            .Interval = 1
+            .LabelStyle.Interval = 5
+            .LineWidth = 2
+            .MajorGrid.LineDashStyle = ChartDashStyle.Dot
+            .MajorGrid.LineColor = Color.Silver
+        End With
 
         Form1.ChartIgnMap.Series(0).Name = "Ign Map #1"
-        Form1.ChartIgnMap.Series("Ign Map #1").ChartType = SeriesChartType.FastLine
-        Form1.ChartIgnMap.Series("Ign Map #1").BorderWidth = 2
-        Form1.ChartIgnMap.Series("Ign Map #1").Color = Color.FromArgb(180, Color.Red)
-
         Form1.ChartIgnMap.Series.Add("Ign Map #2")
-        Form1.ChartIgnMap.Series("Ign Map #2").ChartType = SeriesChartType.FastLine
-        Form1.ChartIgnMap.Series("Ign Map #2").BorderWidth = 2
+        For Each line As Series In Form1.ChartIgnMap.Series
+            line.ChartType = SeriesChartType.FastLine
+            line.BorderWidth = 2
+        Next
+        Form1.ChartIgnMap.Series("Ign Map #1").Color = Color.FromArgb(180, Color.Red)
         Form1.ChartIgnMap.Series("Ign Map #2").Color = Color.FromArgb(180, Color.DeepSkyBlue)
     End Sub
 
     ''' <summary>
-    ''' Redraws both ignition lines, for NrIgnPointsMap1 and NrIgnPointsMap2 points. As on the PV
-    ''' chart, each line runs from 0 RPM to 500 past the higher last breakpoint of the two maps.
-    ''' Any failure, such as a map not yet drawn, leaves the lines as they were.
+    ''' Redraws both lines, for NrIgnPointsMap1 and NrIgnPointsMap2 points. As on the PV chart,
+    ''' each runs from 0 RPM to 500 past the higher last point of the two maps. Any failure, such
+    ''' as a map not yet drawn, leaves the lines as they were.
     ''' </summary>
     Public Sub DrawIgnChart()
         Dim RpmMax As UShort
@@ -55,7 +55,6 @@ Module ChartIgnMode
 
             Form1.ChartIgnMap.ChartAreas(0).AxisX.Minimum = 0
             Form1.ChartIgnMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
-
             DrawIgnLine("Ign Map #1", Form1.Ign1Rpm, Form1.Ign1Angle, CByte(Form1.NrIgnPointsMap1.Value), RpmMax)
             DrawIgnLine("Ign Map #2", Form1.Ign2Rpm, Form1.Ign2Angle, CByte(Form1.NrIgnPointsMap2.Value), RpmMax)
         Catch
@@ -64,8 +63,8 @@ Module ChartIgnMode
     End Sub
 
     ''' <summary>
-    ''' Slot 0 is a lead-in at 0 RPM and slot Points + 1 a tail at RpmMax + 500, both at the angle
-    ''' of the nearest breakpoint; the breakpoints fill slots 1 to Points.
+    ''' Slot 0 is a lead-in at 0 RPM and slot Points + 1 a tail at RpmMax + 500, at the angles of the
+    ''' first and last points, which fill slots 1 to Points.
     ''' </summary>
     Private Sub DrawIgnLine(ByVal name As String, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap, ByVal Points As Byte, ByVal RpmMax As UShort)
         Dim ChartPointsX(Points + 1) As UShort

@@ -1,6 +1,5 @@
 ''' <summary>
-''' The main window: the calibration inputs, the map grids and their charts, and the buttons that
-''' read and write the device, open old .zee files, start the monitor and test the PV positions.
+''' The main window: the calibration, its map grids and charts, and the device's jobs.
 ''' </summary>
 Public Class Form1
 
@@ -34,18 +33,12 @@ Public Class Form1
         DrawPvChart()
     End Sub
 
-    ''' <summary>
-    ''' Ten numbered points: rpm on the first row, angle on the second.
-    ''' </summary>
     Private Sub DrawIgnMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap)
         rpm.DrawPointLabel(forma, 62, 16, 10)
         rpm.DrawIgnRpm(forma, 62, 32, 10)
         angle.DrawIgnAngle(forma, 62, 54, 10)
     End Sub
 
-    ''' <summary>
-    ''' Eight numbered points: rpm on the first row, valve opening on the second.
-    ''' </summary>
     Private Sub DrawPvMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal pv As ClassDrawMap)
         rpm.DrawPointLabel(forma, 62, 16, 8)
         rpm.DrawIgnRpm(forma, 62, 32, 8)
@@ -61,8 +54,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Connect: while no device is open, each tick tries to open one and identifies it; while one
-    ''' is open, each tick checks that it still answers. A failed call closes the link.
+    ''' Connect: with no device open, each tick tries to open and identify one; with one open, it
+    ''' checks that the device still answers. A failed call closes the link.
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         If ftHandle = IntPtr.Zero Then
@@ -85,8 +78,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads the device code and the software version, which follow one another from
-    ''' DEVICE_VER_ADDR, and shows them. Stops at the first failed call.
+    ''' Shows the device code and the software version, which follow one another from DEVICE_VER_ADDR.
     ''' </summary>
     Private Sub IdentifyDevice()
         Dim id(SOFTWARE_VER_ADDR + 2) As Integer
@@ -109,8 +101,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads the device's EEPROM from address 0, as far as its model's calibration goes, and
-    ''' shows it.
+    ''' Shows the device's EEPROM from address 0, as far as its model's calibration goes.
     ''' </summary>
     Private Sub ButtonRead_Click(sender As Object, e As EventArgs) Handles ButtonRead.Click
         Dim dataString As String = ""
@@ -135,8 +126,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Checks that the rpm points of each map rise, then writes the calibration from
-    ''' CALIBRATION_ADDR on and has the device apply it. The bytes below are left alone.
+    ''' Checks that each map's rpm points rise, then writes the calibration from CALIBRATION_ADDR on
+    ''' and has the device apply it.
     ''' </summary>
     Private Sub ButtonWrite_Click(sender As Object, e As EventArgs) Handles ButtonWrite.Click
         Dim dataString As String
@@ -170,9 +161,6 @@ Public Class Form1
         Timer1.Enabled = True
     End Sub
 
-    ''' <summary>
-    ''' Fills the form from an old .zee file, in the layout of the connected model.
-    ''' </summary>
     Private Sub ButtonOpen_Click(sender As Object, e As EventArgs) Handles ButtonOpen.Click
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
@@ -182,16 +170,15 @@ Public Class Form1
             Else
                 ConvertOldZee_pcdi10VT(dataString)
             End If
-            TakeInputText(Me)
         Catch
             MsgBox("The file holds a value that the form cannot take.", MsgBoxStyle.OkOnly, "Error!")
         End Try
+        TakeInputText(Me)
     End Sub
 
     ''' <summary>
-    ''' Makes each input's value the number that its text shows, kept within its range, as Windows
-    ''' does when the value is next read. Show and ConvertOldZee set the text; under Mono a
-    ''' NumericUpDown can miss such a change and keep its old value.
+    ''' Makes each input's value the number its text shows, within its range, as Windows does when
+    ''' the value is next read: Show and ConvertOldZee set the text, which Mono can miss.
     ''' </summary>
     Private Sub TakeInputText(ByVal parent As Control)
         Dim value As Decimal

@@ -63,7 +63,7 @@ static int save(void)
     if (!f)
         return 0;
     for (i = 0; i < sizeof memory; i++)
-        fprintf(f, "%02X%s", memory[i], (i % 32 == 31 || i == EEPROM_SIZE - 1) ? "\n" : " ");
+        fprintf(f, "%02X%s", memory[i], i % 32 == 31 ? "\n" : "");
     return fclose(f) == 0;
 }
 

@@ -2,7 +2,8 @@ Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
 ''' One test for each of the program's jobs, run through its own windows as a user runs them,
-''' then the error paths and model differences that the jobs rest on.
+''' then the error paths and model differences that the jobs rest on: the hex conversions, the
+''' .zee tag lookup and the device link run through them all.
 ''' </summary>
 Public Class JobTests
 
@@ -83,18 +84,6 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub OpenZee_OnPcdi10T_TakesTriggerModeFromItsOwnTag()
-        Dim device As Byte() = NewDevice()
-        device(0) = DEVICE_CODE_PCDI_10T
-        Dim form As Form1 = StartForm(device)
-        Assert.Equal("PCDI-10T", form.LabelDevice.Text)
-
-        Assert.Empty(OpenZee(form, "23:1", "23:0"))
-        Assert.Equal(-1.5D, form.Advance.Value)
-        Assert.False(form.TriggerMode_2.Checked)
-    End Sub
-
-    <Fact>
     Public Sub OpenZee_MissingTagOrBadValue_EndsInAMessage()
         Dim form As Form1 = StartForm(Nothing)
         Dim cannotTake = {"The file holds a value that the form cannot take."}
@@ -134,19 +123,6 @@ Public Class JobTests
         Assert.Equal(11500, Cell(form.Pv5Rpm.Rpm, 8).Value)
         Assert.True(form.TriggerMode_2.Checked)
         Assert.True(form.PvMapSw.Checked)
-    End Sub
-
-    <Fact>
-    Public Sub Read_Pcdi10T_TakesItsShorterLayout()
-        Dim device As Byte() = NewDevice()
-        device(0) = DEVICE_CODE_PCDI_10T
-        device(TRIGGER_MODE_10T_ADDR) = 1
-        Dim form As Form1 = StartForm(device)
-
-        Assert.Empty(Answer(AddressOf form.ButtonRead.PerformClick))
-        Assert.Equal(-2.5D, form.Advance.Value)
-        Assert.False(form.TriggerMode_2.Checked)
-        Assert.Equal(0, form.PvDeviation.Value)
     End Sub
 
     <Fact>
@@ -231,13 +207,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Monitor_OnPcdi10T_HidesThePvValues_AndClosesWhenTheLinkFails()
+    Public Sub Pcdi10T_ReadsOpensAndMonitorsInItsOwnLayout()
         Dim device As Byte() = NewDevice()
         device(0) = DEVICE_CODE_PCDI_10T
+        device(TRIGGER_MODE_10T_ADDR) = 1
         Dim form As Form1 = StartForm(device)
+        Assert.Equal("PCDI-10T", form.LabelDevice.Text)
+
+        Assert.Empty(Answer(AddressOf form.ButtonRead.PerformClick))
+        Assert.Equal(-2.5D, form.Advance.Value)
+        Assert.False(form.TriggerMode_2.Checked)
+        Assert.Equal(0, form.PvDeviation.Value)
+
+        ' The trigger mode comes from its own tag, not from the advance before it.
+        Assert.Empty(OpenZee(form, "23:1", "23:0"))
+        Assert.Equal(-1.5D, form.Advance.Value)
+        Assert.False(form.TriggerMode_2.Checked)
+
         Dim monitor As FormMonitor = OpenMonitor(form, device)
         Assert.False(monitor.LabelPvAngle.Visible)
-
         IO.File.Delete(DeviceFile)
         Assert.True(Pump(Function() monitor.IsDisposed))
         Assert.True(form.Enabled)
