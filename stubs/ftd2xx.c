@@ -4,9 +4,9 @@
  * the device's one-byte protocol from a plain memory file.
  *
  * The file is named by the environment variable PCDI_DEVICE and holds hex digit pairs
- * (whitespace ignored): 512 bytes of EEPROM, then 64 bytes of RAM. It is read afresh for every
- * command and written back after every write, so a change to the file shows on the next read.
- * With PCDI_DEVICE unset or its file missing, no device is plugged in.
+ * (whitespace and # comments ignored): 512 bytes of EEPROM, then 64 bytes of RAM. It is read
+ * afresh for every command and written back after every write, so a change to the file shows
+ * on the next read. With PCDI_DEVICE unset or its file missing, no device is plugged in.
  *
  * Commands: "A" lo hi sets the address pointer; "R" and "r" read RAM and EEPROM, "W" v and
  * "w" v write them, each moving the pointer on by one; "S" applies the settings. Each answers
@@ -43,6 +43,9 @@ static int load(void)
         return 0;
     memset(memory, 0, sizeof memory);
     while ((c = fgetc(f)) != EOF && digits < 2 * (int)sizeof memory) {
+        if (c == '#')
+            while ((c = fgetc(f)) != EOF && c != '\n')
+                ;
         if (!isxdigit(c))
             continue;
         value = value * 16 + (isdigit(c) ? c - '0' : tolower(c) - 'a' + 10);

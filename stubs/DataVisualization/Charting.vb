@@ -42,10 +42,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             target.Scale.MaxAuto = Double.IsNaN(Maximum)
             If Not target.Scale.MaxAuto Then target.Scale.Max = Maximum
             target.Scale.MagAuto = False
-            target.Scale.MinorStepAuto = Interval <= 0
             target.Scale.MinorStep = Interval
-            target.Scale.MajorStepAuto = Interval <= 0 AndAlso LabelStyle.Interval <= 0
+            target.Scale.MinorStepAuto = Interval <= 0
             target.Scale.MajorStep = If(LabelStyle.Interval > 0, LabelStyle.Interval, Interval)
+            target.Scale.MajorStepAuto = Interval <= 0 AndAlso LabelStyle.Interval <= 0
             For Each line As MinorGrid In {target.MajorGrid, target.MinorGrid}
                 line.IsVisible = True
                 line.Color = MajorGrid.LineColor
