@@ -26,6 +26,7 @@ Public Class Form1
         DrawPvMap(GroupBoxPvMap3, Pv3Rpm, Pv3Angle)
         DrawPvMap(GroupBoxPvMap4, Pv4Rpm, Pv4Angle)
         DrawPvMap(GroupBoxPvMap5, Pv5Rpm, Pv5Angle)
+        TakeInputText(Me, True)
 
         ChartIgnInit()
         ChartPvInit()
@@ -178,17 +179,24 @@ Public Class Form1
 
     ''' <summary>
     ''' Makes each input's value the number its text shows, within its range, as Windows does when
-    ''' the value is next read: Show and ConvertOldZee set the text, which Mono can miss.
+    ''' the value is next read: Show, ConvertOldZee and a one-keystroke edit set the text, which
+    ''' Mono can miss. With onLeave, each input does this instead whenever it is left.
     ''' </summary>
-    Private Sub TakeInputText(ByVal parent As Control)
-        Dim value As Decimal
+    Private Sub TakeInputText(ByVal parent As Control, Optional ByVal onLeave As Boolean = False)
         For Each c As Control In parent.Controls
-            Dim input As NumericUpDown = TryCast(c, NumericUpDown)
-            If input IsNot Nothing AndAlso Decimal.TryParse(input.Text, value) Then
-                input.Value = Math.Min(Math.Max(value, input.Minimum), input.Maximum)
+            If TypeOf c Is NumericUpDown AndAlso onLeave Then
+                AddHandler c.Leave, AddressOf Input_Leave
+            ElseIf TypeOf c Is NumericUpDown Then
+                Input_Leave(c, EventArgs.Empty)
             End If
-            TakeInputText(c)
+            TakeInputText(c, onLeave)
         Next
+    End Sub
+
+    Private Sub Input_Leave(sender As Object, e As EventArgs)
+        Dim input As NumericUpDown = sender
+        Dim value As Decimal
+        If Decimal.TryParse(input.Text, value) Then input.Value = Math.Min(Math.Max(value, input.Minimum), input.Maximum)
     End Sub
 
     Private Sub ButtonMonitor_Click(sender As Object, e As EventArgs) Handles ButtonMonitor.Click

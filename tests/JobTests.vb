@@ -32,12 +32,18 @@ Public Class JobTests
 
     <Fact>
     Public Sub EditMaps_CellAndPointCountChangesRedrawTheirLines()
-        Dim form As Form1 = StartForm(Nothing)
+        Dim device As Byte() = NewDevice()
+        device(NR_IGN_POINTS_ADDR + 1) = 7
+        Dim form As Form1 = StartForm(device)
+        Answer(AddressOf form.ButtonRead.PerformClick)
 
         Cell(form.Ign2Angle.Angle, 3).Value = 22.5D
         Assert.Equal(22.5, Line(form.ChartIgnMap, "Ign Map #2")(3).YValues(0))
-        form.NrIgnPointsMap1.Value = 4
-        Assert.Equal(6, Line(form.ChartIgnMap, "Ign Map #1").Count)
+        ' A one-keystroke edit of the 7 points read, taken when the box is left.
+        form.NrIgnPointsMap1.Focus()
+        form.NrIgnPointsMap1.Text = "5"
+        form.ButtonWrite.Focus()
+        Assert.Equal(7, Line(form.ChartIgnMap, "Ign Map #1").Count)
         Cell(form.Pv3Rpm.Rpm, 2).Value = 2500
         Assert.Equal(2500, Line(form.ChartPvMap, "PV Map #3")(2).XValue)
         form.PvMap2Points.Value = 3
