@@ -84,8 +84,10 @@ ReSend:
 
         'Lee el valor de la Fuente
         AVR_SetAddress(33)
+        If (comErr = 1) Then GoTo endLbl
 
         strTmp = Avr_ReadData
+        If (comErr = 1) Then GoTo endLbl
         decTmp = ConvertStrToDec(strTmp)
         ' The warning needs characters 4-5 of AvrSoftwareVer to be at least 32 and a reading of at
         ' least 200.
