@@ -45,13 +45,13 @@ Module ChartIgnMode
     ''' </summary>
     Public Sub DrawIgnChart()
         Dim RpmMax As UShort
-        Dim alpha As NumericUpDown
+        Dim input As NumericUpDown
 
         Try
-            alpha = Form1.Ign1Rpm.Rpm.Item(Form1.NrIgnPointsMap1.Value)
-            RpmMax = CUShort(alpha.Value)
-            alpha = Form1.Ign2Rpm.Rpm.Item(Form1.NrIgnPointsMap2.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            input = Form1.Ign1Rpm.Rpm.Item(Form1.NrIgnPointsMap1.Value)
+            RpmMax = CUShort(input.Value)
+            input = Form1.Ign2Rpm.Rpm.Item(Form1.NrIgnPointsMap2.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
             Form1.ChartIgnMap.ChartAreas(0).AxisX.Minimum = 0
             Form1.ChartIgnMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
@@ -69,13 +69,13 @@ Module ChartIgnMode
     Private Sub DrawIgnLine(ByVal name As String, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap, ByVal Points As Byte, ByVal RpmMax As UShort)
         Dim ChartPointsX(Points + 1) As UShort
         Dim ChartPointsY(Points + 1) As Decimal
-        Dim alpha As NumericUpDown
+        Dim input As NumericUpDown
 
         For x As Byte = 1 To Points
-            alpha = rpm.Rpm.Item(x)
-            ChartPointsX(x) = CUShort(alpha.Value)
-            alpha = angle.Angle.Item(x)
-            ChartPointsY(x) = alpha.Value
+            input = rpm.Rpm.Item(x)
+            ChartPointsX(x) = CUShort(input.Value)
+            input = angle.Angle.Item(x)
+            ChartPointsY(x) = input.Value
         Next
         ChartPointsX(Points + 1) = RpmMax + 500
         ChartPointsY(0) = ChartPointsY(1)

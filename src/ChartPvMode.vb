@@ -63,8 +63,8 @@ Module ChartPvMode
     ''' </summary>
     Public Sub DrawPvChart()
         Dim RpmMax As UShort = 0
-        Dim forma As ClassDrawMap
-        Dim alpha As NumericUpDown
+        Dim map As ClassDrawMap
+        Dim input As NumericUpDown
         Dim ChartPointsY() As Decimal
         Dim ChartPointsX() As UShort
         Dim Points As Byte
@@ -72,28 +72,28 @@ Module ChartPvMode
         ' Any failure jumps to the empty Catch. Lines not yet bound keep whatever they last
         ' showed.
         Try
-            forma = Form1.Pv1Rpm
+            map = Form1.Pv1Rpm
             ' Rpm is a 1-based Collection, so this is the last active breakpoint, taken as the
             ' table's top RPM. A point count of zero makes Item(0) fail. That happens before any
             ' line is bound, so nothing is redrawn.
-            alpha = forma.Rpm.Item(Form1.PvMap1Points.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            input = map.Rpm.Item(Form1.PvMap1Points.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
-            forma = Form1.Pv2Rpm
-            alpha = forma.Rpm.Item(Form1.PvMap2Points.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            map = Form1.Pv2Rpm
+            input = map.Rpm.Item(Form1.PvMap2Points.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
-            forma = Form1.Pv3Rpm
-            alpha = forma.Rpm.Item(Form1.PvMap3Points.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            map = Form1.Pv3Rpm
+            input = map.Rpm.Item(Form1.PvMap3Points.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
-            forma = Form1.Pv4Rpm
-            alpha = forma.Rpm.Item(Form1.PvMap4Points.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            map = Form1.Pv4Rpm
+            input = map.Rpm.Item(Form1.PvMap4Points.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
-            forma = Form1.Pv5Rpm
-            alpha = forma.Rpm.Item(Form1.PvMap5Points.Value)
-            If alpha.Value > RpmMax Then RpmMax = CUShort(alpha.Value)
+            map = Form1.Pv5Rpm
+            input = map.Rpm.Item(Form1.PvMap5Points.Value)
+            If input.Value > RpmMax Then RpmMax = CUShort(input.Value)
 
             'Draw Table #1
             ReDim ChartPointsY(CInt(Form1.PvMap1Points.Value + 1))
@@ -101,11 +101,11 @@ Module ChartPvMode
             ' is a tail at RpmMax + 500. The breakpoints fill slots 1 to Points.
             ReDim ChartPointsX(CInt(Form1.PvMap1Points.Value + 1))
 
-            forma = Form1.Pv1Rpm
+            map = Form1.Pv1Rpm
             Points = CByte(Form1.PvMap1Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Rpm.Item(x)
-                ChartPointsX(x) = CUShort(alpha.Value)
+                input = map.Rpm.Item(x)
+                ChartPointsX(x) = CUShort(input.Value)
             Next
             ChartPointsX(0) = 0
             ' The RPM inputs cap at 25000, so RpmMax + 500 stays inside the UShort range.
@@ -114,11 +114,11 @@ Module ChartPvMode
             Form1.ChartPvMap.ChartAreas(0).AxisX.Minimum = ChartPointsX(0)
             Form1.ChartPvMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
 
-            forma = Form1.Pv1Angle
+            map = Form1.Pv1Angle
             Points = CByte(Form1.PvMap1Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Pv.Item(x)
-                ChartPointsY(x) = CDec(alpha.Value)
+                input = map.Pv.Item(x)
+                ChartPointsY(x) = CDec(input.Value)
             Next
             ' The end slots repeat the first and last values, so the line runs flat to both axis
             ' ends. For 1000/2000/3000 RPM at 20/50/80 % with RpmMax 6000: X =
@@ -134,11 +134,11 @@ Module ChartPvMode
             ' reaches this line.
             ReDim Preserve ChartPointsX(CInt(Form1.PvMap2Points.Value + 1))
 
-            forma = Form1.Pv2Rpm
+            map = Form1.Pv2Rpm
             Points = CByte(Form1.PvMap2Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Rpm.Item(x)
-                ChartPointsX(x) = CUShort(alpha.Value)
+                input = map.Rpm.Item(x)
+                ChartPointsX(x) = CUShort(input.Value)
             Next
             ChartPointsX(0) = 0
             ChartPointsX(CInt(Form1.PvMap2Points.Value + 1)) = RpmMax + 500
@@ -146,11 +146,11 @@ Module ChartPvMode
             Form1.ChartPvMap.ChartAreas(0).AxisX.Minimum = ChartPointsX(0)
             Form1.ChartPvMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
 
-            forma = Form1.Pv2Angle
+            map = Form1.Pv2Angle
             Points = CByte(Form1.PvMap2Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Pv.Item(x)
-                ChartPointsY(x) = CDec(alpha.Value)
+                input = map.Pv.Item(x)
+                ChartPointsY(x) = CDec(input.Value)
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap2Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap2Points.Value))
@@ -161,11 +161,11 @@ Module ChartPvMode
             ReDim Preserve ChartPointsY(CInt(Form1.PvMap3Points.Value + 1))
             ReDim Preserve ChartPointsX(CInt(Form1.PvMap3Points.Value + 1))
 
-            forma = Form1.Pv3Rpm
+            map = Form1.Pv3Rpm
             Points = CByte(Form1.PvMap3Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Rpm.Item(x)
-                ChartPointsX(x) = CUShort(alpha.Value)
+                input = map.Rpm.Item(x)
+                ChartPointsX(x) = CUShort(input.Value)
             Next
             ChartPointsX(0) = 0
             ChartPointsX(CInt(Form1.PvMap3Points.Value + 1)) = RpmMax + 500
@@ -173,11 +173,11 @@ Module ChartPvMode
             Form1.ChartPvMap.ChartAreas(0).AxisX.Minimum = ChartPointsX(0)
             Form1.ChartPvMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
 
-            forma = Form1.Pv3Angle
+            map = Form1.Pv3Angle
             Points = CByte(Form1.PvMap3Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Pv.Item(x)
-                ChartPointsY(x) = CDec(alpha.Value)
+                input = map.Pv.Item(x)
+                ChartPointsY(x) = CDec(input.Value)
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap3Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap3Points.Value))
@@ -188,11 +188,11 @@ Module ChartPvMode
             ReDim Preserve ChartPointsY(CInt(Form1.PvMap4Points.Value + 1))
             ReDim Preserve ChartPointsX(CInt(Form1.PvMap4Points.Value + 1))
 
-            forma = Form1.Pv4Rpm
+            map = Form1.Pv4Rpm
             Points = CByte(Form1.PvMap4Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Rpm.Item(x)
-                ChartPointsX(x) = CUShort(alpha.Value)
+                input = map.Rpm.Item(x)
+                ChartPointsX(x) = CUShort(input.Value)
             Next
             ChartPointsX(0) = 0
             ChartPointsX(CInt(Form1.PvMap4Points.Value + 1)) = RpmMax + 500
@@ -200,11 +200,11 @@ Module ChartPvMode
             Form1.ChartPvMap.ChartAreas(0).AxisX.Minimum = ChartPointsX(0)
             Form1.ChartPvMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
 
-            forma = Form1.Pv4Angle
+            map = Form1.Pv4Angle
             Points = CByte(Form1.PvMap4Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Pv.Item(x)
-                ChartPointsY(x) = CDec(alpha.Value)
+                input = map.Pv.Item(x)
+                ChartPointsY(x) = CDec(input.Value)
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap4Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap4Points.Value))
@@ -216,11 +216,11 @@ Module ChartPvMode
             ReDim Preserve ChartPointsY(CInt(Form1.PvMap5Points.Value + 1))
             ReDim Preserve ChartPointsX(CInt(Form1.PvMap5Points.Value + 1))
 
-            forma = Form1.Pv5Rpm
+            map = Form1.Pv5Rpm
             Points = CByte(Form1.PvMap5Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Rpm.Item(x)
-                ChartPointsX(x) = CUShort(alpha.Value)
+                input = map.Rpm.Item(x)
+                ChartPointsX(x) = CUShort(input.Value)
             Next
             ChartPointsX(0) = 0
             ChartPointsX(CInt(Form1.PvMap5Points.Value + 1)) = RpmMax + 500
@@ -228,11 +228,11 @@ Module ChartPvMode
             Form1.ChartPvMap.ChartAreas(0).AxisX.Minimum = ChartPointsX(0)
             Form1.ChartPvMap.ChartAreas(0).AxisX.Maximum = RpmMax + 500
 
-            forma = Form1.Pv5Angle
+            map = Form1.Pv5Angle
             Points = CByte(Form1.PvMap5Points.Value)
             For x As Byte = 1 To Points
-                alpha = forma.Pv.Item(x)
-                ChartPointsY(x) = CDec(alpha.Value)
+                input = map.Pv.Item(x)
+                ChartPointsY(x) = CDec(input.Value)
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap5Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap5Points.Value))

@@ -16,84 +16,84 @@ Public Class ClassDrawMap
     Public Angle As New Collection
     Public Pv As New Collection
 
-    Public Sub DrawPointLabel(forma As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
+    Public Sub DrawPointLabel(parent As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
         For count = 0 To NrOfControls - 1
-            Dim alpha As New Label
+            Dim pointLabel As New Label
             Dim value As String = ""
-            alpha.Font = New System.Drawing.Font(CStr(0), 8)
-            alpha.Font = New Font(alpha.Font, FontStyle.Regular)
-            alpha.Width = componentWidth
-            alpha.Height = 13
+            pointLabel.Font = New System.Drawing.Font(CStr(0), 8)
+            pointLabel.Font = New Font(pointLabel.Font, FontStyle.Regular)
+            pointLabel.Width = componentWidth
+            pointLabel.Height = 13
             ' A 54 px step with 55 px wide controls means neighbours overlap by one pixel.
-            alpha.Left = left + (count * 54)
-            alpha.Top = top
-            alpha.TextAlign = ContentAlignment.MiddleCenter
+            pointLabel.Left = left + (count * 54)
+            pointLabel.Top = top
+            pointLabel.TextAlign = ContentAlignment.MiddleCenter
             value = CStr(count + 1)
-            alpha.Text = value
-            forma.Controls.Add(alpha)
+            pointLabel.Text = value
+            parent.Controls.Add(pointLabel)
         Next
     End Sub
 
     ''' <summary>
     ''' Ignition advance from 0 to 85 degrees in 0.1 steps. Every cell starts at 15.
     ''' </summary>
-    Public Sub DrawIgnAngle(forma As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
+    Public Sub DrawIgnAngle(parent As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
         For count = 0 To NrOfControls - 1
-            Dim alpha As New NumericUpDown
-            alpha.TextAlign = HorizontalAlignment.Center
-            alpha.Font = New System.Drawing.Font(CStr(0), 8)
-            alpha.Increment = 0.1D
-            alpha.Maximum = 85
-            alpha.Minimum = 0
-            alpha.DecimalPlaces = 1
-            alpha.Width = componentWidth
-            alpha.Left = left + (count * 54)
-            alpha.Top = top
-            alpha.Value = 15
-            Angle.Add(alpha)
-            forma.Controls.Add(alpha)
+            Dim input As New NumericUpDown
+            input.TextAlign = HorizontalAlignment.Center
+            input.Font = New System.Drawing.Font(CStr(0), 8)
+            input.Increment = 0.1D
+            input.Maximum = 85
+            input.Minimum = 0
+            input.DecimalPlaces = 1
+            input.Width = componentWidth
+            input.Left = left + (count * 54)
+            input.Top = top
+            input.Value = 15
+            Angle.Add(input)
+            parent.Controls.Add(input)
             ' The handler is added after Value is set, so filling in the defaults does not trigger
             ' a redraw.
-            AddHandler alpha.ValueChanged, AddressOf angleChange
+            AddHandler input.ValueChanged, AddressOf angleChange
 
         Next
-        Dim beta As New Label
-        beta.Top = top
+        Dim unitLabel As New Label
+        unitLabel.Top = top
         ' The unit label sits just right of the last control.
-        beta.Left = left + (NrOfControls * 54)
-        beta.Font = New System.Drawing.Font(CStr(0), 8)
-        beta.Width = 30
-        beta.Height = 13
-        beta.Text = "deg"
-        forma.Controls.Add(beta)
+        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
+        unitLabel.Width = 30
+        unitLabel.Height = 13
+        unitLabel.Text = "deg"
+        parent.Controls.Add(unitLabel)
     End Sub
 
-    Public Sub DrawIgnRpm(forma As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
+    Public Sub DrawIgnRpm(parent As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
         For count = 0 To NrOfControls - 1
-            Dim alpha As New NumericUpDown
-            alpha.TextAlign = HorizontalAlignment.Center
-            alpha.Font = New System.Drawing.Font(CStr(0), 8)
-            alpha.Increment = 100
-            alpha.Maximum = 25000
-            alpha.Minimum = 100
-            alpha.Width = componentWidth
-            alpha.Left = left + (count * 54)
-            alpha.Top = top
+            Dim input As New NumericUpDown
+            input.TextAlign = HorizontalAlignment.Center
+            input.Font = New System.Drawing.Font(CStr(0), 8)
+            input.Increment = 100
+            input.Maximum = 25000
+            input.Minimum = 100
+            input.Width = componentWidth
+            input.Left = left + (count * 54)
+            input.Top = top
             ' The defaults rise by 1000 per cell: 1000, 2000, and so on. Above 25 controls the
             ' default passes Maximum 25000 and setting Value throws.
-            alpha.Value = (1000 + (count * 1000))
-            Rpm.Add(alpha)
-            forma.Controls.Add(alpha)
-            AddHandler alpha.ValueChanged, AddressOf RpmChange
+            input.Value = (1000 + (count * 1000))
+            Rpm.Add(input)
+            parent.Controls.Add(input)
+            AddHandler input.ValueChanged, AddressOf RpmChange
         Next
-        Dim beta As New Label
-        beta.Top = top
-        beta.Left = left + (NrOfControls * 54)
-        beta.Font = New System.Drawing.Font(CStr(0), 8)
-        beta.Width = 35
-        beta.Height = 13
-        beta.Text = "RPM"
-        forma.Controls.Add(beta)
+        Dim unitLabel As New Label
+        unitLabel.Top = top
+        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
+        unitLabel.Width = 35
+        unitLabel.Height = 13
+        unitLabel.Text = "RPM"
+        parent.Controls.Add(unitLabel)
     End Sub
 
 
@@ -101,33 +101,33 @@ Public Class ClassDrawMap
     ''' Valve opening as a whole percentage from 0 to 100. It shares angleChange, so a PV edit
     ''' redraws both charts.
     ''' </summary>
-    Public Sub DrawPvAngle(forma As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
+    Public Sub DrawPvAngle(parent As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
         For count = 0 To NrOfControls - 1
-            Dim alpha As New NumericUpDown
-            alpha.TextAlign = HorizontalAlignment.Center
-            alpha.Font = New System.Drawing.Font(CStr(0), 8)
-            alpha.Increment = 1
-            alpha.Maximum = 100
-            alpha.Minimum = 0
-            alpha.DecimalPlaces = 0
-            alpha.Width = componentWidth
-            alpha.Height = componentHeight
-            alpha.Left = left + (count * 54)
-            alpha.Top = top
-            alpha.Value = 0
-            Pv.Add(alpha)
-            forma.Controls.Add(alpha)
-            AddHandler alpha.ValueChanged, AddressOf angleChange
+            Dim input As New NumericUpDown
+            input.TextAlign = HorizontalAlignment.Center
+            input.Font = New System.Drawing.Font(CStr(0), 8)
+            input.Increment = 1
+            input.Maximum = 100
+            input.Minimum = 0
+            input.DecimalPlaces = 0
+            input.Width = componentWidth
+            input.Height = componentHeight
+            input.Left = left + (count * 54)
+            input.Top = top
+            input.Value = 0
+            Pv.Add(input)
+            parent.Controls.Add(input)
+            AddHandler input.ValueChanged, AddressOf angleChange
 
         Next
-        Dim beta As New Label
-        beta.Top = top
-        beta.Left = left + (NrOfControls * 54)
-        beta.Font = New System.Drawing.Font(CStr(0), 8)
-        beta.Width = 30
-        beta.Height = 13
-        beta.Text = "%"
-        forma.Controls.Add(beta)
+        Dim unitLabel As New Label
+        unitLabel.Top = top
+        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
+        unitLabel.Width = 30
+        unitLabel.Height = 13
+        unitLabel.Text = "%"
+        parent.Controls.Add(unitLabel)
     End Sub
 
 

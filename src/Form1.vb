@@ -34,16 +34,16 @@ Public Class Form1
         DrawPvChart()
     End Sub
 
-    Private Sub DrawIgnMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap)
-        rpm.DrawPointLabel(forma, 62, 16, 10)
-        rpm.DrawIgnRpm(forma, 62, 32, 10)
-        angle.DrawIgnAngle(forma, 62, 54, 10)
+    Private Sub DrawIgnMap(ByVal parent As GroupBox, ByVal rpm As ClassDrawMap, ByVal angle As ClassDrawMap)
+        rpm.DrawPointLabel(parent, 62, 16, 10)
+        rpm.DrawIgnRpm(parent, 62, 32, 10)
+        angle.DrawIgnAngle(parent, 62, 54, 10)
     End Sub
 
-    Private Sub DrawPvMap(ByVal forma As GroupBox, ByVal rpm As ClassDrawMap, ByVal pv As ClassDrawMap)
-        rpm.DrawPointLabel(forma, 62, 16, 8)
-        rpm.DrawIgnRpm(forma, 62, 32, 8)
-        pv.DrawPvAngle(forma, 62, 54, 8)
+    Private Sub DrawPvMap(ByVal parent As GroupBox, ByVal rpm As ClassDrawMap, ByVal pv As ClassDrawMap)
+        rpm.DrawPointLabel(parent, 62, 16, 8)
+        rpm.DrawIgnRpm(parent, 62, 32, 8)
+        pv.DrawPvAngle(parent, 62, 54, 8)
     End Sub
 
     Private Sub IgnPoints_ValueChanged(sender As Object, e As EventArgs) Handles NrIgnPointsMap1.ValueChanged, NrIgnPointsMap2.ValueChanged
