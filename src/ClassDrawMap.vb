@@ -19,17 +19,15 @@ Public Class ClassDrawMap
     Public Sub DrawPointLabel(parent As GroupBox, left As Integer, top As Integer, NrOfControls As Integer)
         For count = 0 To NrOfControls - 1
             Dim pointLabel As New Label
-            Dim value As String = ""
             pointLabel.Font = New System.Drawing.Font(CStr(0), 8)
             pointLabel.Font = New Font(pointLabel.Font, FontStyle.Regular)
             pointLabel.Width = componentWidth
             pointLabel.Height = 13
-            ' A 54 px step with 55 px wide controls means neighbours overlap by one pixel.
-            pointLabel.Left = left + (count * 54)
+            ' With a spacer of -1, neighbours overlap by one pixel.
+            pointLabel.Left = left + (count * (componentWidth + componentSpacer))
             pointLabel.Top = top
             pointLabel.TextAlign = ContentAlignment.MiddleCenter
-            value = CStr(count + 1)
-            pointLabel.Text = value
+            pointLabel.Text = CStr(count + 1)
             parent.Controls.Add(pointLabel)
         Next
     End Sub
@@ -47,7 +45,7 @@ Public Class ClassDrawMap
             input.Minimum = 0
             input.DecimalPlaces = 1
             input.Width = componentWidth
-            input.Left = left + (count * 54)
+            input.Left = left + (count * (componentWidth + componentSpacer))
             input.Top = top
             input.Value = 15
             Angle.Add(input)
@@ -60,7 +58,7 @@ Public Class ClassDrawMap
         Dim unitLabel As New Label
         unitLabel.Top = top
         ' The unit label sits just right of the last control.
-        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Left = left + (NrOfControls * (componentWidth + componentSpacer))
         unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
         unitLabel.Width = 30
         unitLabel.Height = 13
@@ -77,7 +75,7 @@ Public Class ClassDrawMap
             input.Maximum = 25000
             input.Minimum = 100
             input.Width = componentWidth
-            input.Left = left + (count * 54)
+            input.Left = left + (count * (componentWidth + componentSpacer))
             input.Top = top
             ' The defaults rise by 1000 per cell: 1000, 2000, and so on. Above 25 controls the
             ' default passes Maximum 25000 and setting Value throws.
@@ -88,7 +86,7 @@ Public Class ClassDrawMap
         Next
         Dim unitLabel As New Label
         unitLabel.Top = top
-        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Left = left + (NrOfControls * (componentWidth + componentSpacer))
         unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
         unitLabel.Width = 35
         unitLabel.Height = 13
@@ -112,7 +110,7 @@ Public Class ClassDrawMap
             input.DecimalPlaces = 0
             input.Width = componentWidth
             input.Height = componentHeight
-            input.Left = left + (count * 54)
+            input.Left = left + (count * (componentWidth + componentSpacer))
             input.Top = top
             input.Value = 0
             Pv.Add(input)
@@ -122,7 +120,7 @@ Public Class ClassDrawMap
         Next
         Dim unitLabel As New Label
         unitLabel.Top = top
-        unitLabel.Left = left + (NrOfControls * 54)
+        unitLabel.Left = left + (NrOfControls * (componentWidth + componentSpacer))
         unitLabel.Font = New System.Drawing.Font(CStr(0), 8)
         unitLabel.Width = 30
         unitLabel.Height = 13
