@@ -1,4 +1,3 @@
-Imports System.Windows.Forms.DataVisualization
 Imports System.Windows.Forms.DataVisualization.Charting
 
 
@@ -17,7 +16,7 @@ Module ChartPvMode
         Form1.ChartPvMap.ChartAreas(0).AxisX.Interval = 500
         Form1.ChartPvMap.ChartAreas(0).AxisX.LabelStyle.Interval = 1000
         Form1.ChartPvMap.ChartAreas(0).AxisX.LineWidth = 2
-        Form1.ChartPvMap.ChartAreas(0).AxisX.MajorGrid.LineDashStyle = DataVisualization.Charting.ChartDashStyle.Dot
+        Form1.ChartPvMap.ChartAreas(0).AxisX.MajorGrid.LineDashStyle = ChartDashStyle.Dot
         Form1.ChartPvMap.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.Silver
 
         ' Valve opening is a percentage, so the Y axis stops at 100, the same as the PV input
@@ -26,7 +25,7 @@ Module ChartPvMode
         Form1.ChartPvMap.ChartAreas(0).AxisY.Interval = 5
         Form1.ChartPvMap.ChartAreas(0).AxisY.LabelStyle.Interval = 10
         Form1.ChartPvMap.ChartAreas(0).AxisY.LineWidth = 2
-        Form1.ChartPvMap.ChartAreas(0).AxisY.MajorGrid.LineDashStyle = DataVisualization.Charting.ChartDashStyle.Dot
+        Form1.ChartPvMap.ChartAreas(0).AxisY.MajorGrid.LineDashStyle = ChartDashStyle.Dot
         Form1.ChartPvMap.ChartAreas(0).AxisY.MajorGrid.LineColor = Color.Silver
 
 
@@ -118,7 +117,7 @@ Module ChartPvMode
             Points = CByte(Form1.PvMap1Points.Value)
             For x As Byte = 1 To Points
                 input = map.Pv.Item(x)
-                ChartPointsY(x) = CDec(input.Value)
+                ChartPointsY(x) = input.Value
             Next
             ' The end slots repeat the first and last values, so the line runs flat to both axis
             ' ends. For 1000/2000/3000 RPM at 20/50/80 % with RpmMax 6000: X =
@@ -150,7 +149,7 @@ Module ChartPvMode
             Points = CByte(Form1.PvMap2Points.Value)
             For x As Byte = 1 To Points
                 input = map.Pv.Item(x)
-                ChartPointsY(x) = CDec(input.Value)
+                ChartPointsY(x) = input.Value
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap2Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap2Points.Value))
@@ -177,7 +176,7 @@ Module ChartPvMode
             Points = CByte(Form1.PvMap3Points.Value)
             For x As Byte = 1 To Points
                 input = map.Pv.Item(x)
-                ChartPointsY(x) = CDec(input.Value)
+                ChartPointsY(x) = input.Value
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap3Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap3Points.Value))
@@ -204,7 +203,7 @@ Module ChartPvMode
             Points = CByte(Form1.PvMap4Points.Value)
             For x As Byte = 1 To Points
                 input = map.Pv.Item(x)
-                ChartPointsY(x) = CDec(input.Value)
+                ChartPointsY(x) = input.Value
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap4Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap4Points.Value))
@@ -232,7 +231,7 @@ Module ChartPvMode
             Points = CByte(Form1.PvMap5Points.Value)
             For x As Byte = 1 To Points
                 input = map.Pv.Item(x)
-                ChartPointsY(x) = CDec(input.Value)
+                ChartPointsY(x) = input.Value
             Next
             ChartPointsY(0) = ChartPointsY(1)
             ChartPointsY(CInt(Form1.PvMap5Points.Value + 1)) = ChartPointsY(CInt(Form1.PvMap5Points.Value))

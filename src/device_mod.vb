@@ -41,7 +41,7 @@ Module device_mod
     Public Const REV_ADDR As UInt16 = &H4B               'rev * 100 reserved 30 byte
     Public Const NR_IGN_POINTS_ADDR As UInt16 = &H69     '1 byte 
     Public Const SHIFT_LIGHT_ADDR As UInt16 = &H6C       '1 byte * 100
-    Public Const QUICK_SHIFT_ADDR As UInt16 = &H6D       '，1 byte
+    Public Const QUICK_SHIFT_ADDR As UInt16 = &H6D       '1 byte
     Public Const IGN_MAP_SW_ADDR As UInt16 = &H6E        '1 byte
     Public Const ADVANCE_ADDR As UInt16 = &H6F           '2 byte
     Public Const PV_SETTING_NR_ADDR As UInt16 = &H71     '1 byte
@@ -78,7 +78,6 @@ Module device_mod
     ''' stored 125 appears as 12.5.
     ''' </summary>
     Private Sub ShowAngleArray(ByVal array As ClassDrawMap, ByVal NrOfControls As Integer, ByVal addr As UInt16, ByVal dString As String)
-        Dim i As Integer = 0
         Dim numControl As NumericUpDown
 
         With array
@@ -93,7 +92,6 @@ Module device_mod
     ''' Reads one byte per point and shows it multiplied by 100, so a stored 85 appears as 8500 rpm.
     ''' </summary>
     Private Sub ShowRpmArray(ByVal array As ClassDrawMap, ByVal NrOfControls As Integer, ByVal addr As UInt16, ByVal dString As String)
-        Dim i As Integer = 0
         Dim numControl As NumericUpDown
 
         With array
@@ -108,7 +106,6 @@ Module device_mod
     ''' Reads one raw byte per point, with no scaling.
     ''' </summary>
     Private Sub ShowPercentArray(ByVal array As ClassDrawMap, ByVal NrOfControls As Integer, ByVal addr As UInt16, ByVal dString As String)
-        Dim i As Integer = 0
         Dim numControl As NumericUpDown
 
         With array
@@ -126,7 +123,6 @@ Module device_mod
     ''' rest stay unchanged.
     ''' </summary>
     Public Sub ShowCalibration_PCDI_10VT(ByVal dataString As String)
-        Dim i As Integer = 0
 
         Try
 
@@ -193,7 +189,6 @@ Module device_mod
     ''' read.
     ''' </summary>
     Public Sub ShowCalibration_PCDI_10T(ByVal dataString As String)
-        Dim i As Integer = 0
 
         Try
 
